@@ -203,7 +203,7 @@ Public Class Form1
             Await Task.Delay(200)
         Next
 
-        Dim novoForm As New Form2
+        Dim novoForm As New Form3
         novoForm.Show()
         Me.Hide()
     End Sub
