@@ -1,0 +1,77 @@
+Public Class Form4Tests
+    Inherits FormTest
+
+    Private Shared ReadOnly EnbFiles As String() = {"d3d9.dll", "enbeffect.fx", "enblocal.ini", "enbseries.ini"}
+    Private Const Success As String = "Arquivos da ENB copiados com sucesso para a pasta do GTA!"
+
+    <Fact>
+    Public Sub LoadFillsTheComboBoxesAndSelectsTheFirstItem()
+        UiSession.Run(
+            Sub(ui)
+                Dim form4 As New Form4()
+                form4.Show()
+                AssertOptions(form4.ComboBoxENB, "ENB - PC FORTE", "ENB - PC MÉDIO", "ENB - PC FRACO", "ENB - PC SUPER FRACO")
+                AssertOptions(form4.ComboBoxDesempenho, "Reduzir consumo de memória", "Melhorar desempenho", "Desempenho equilibrado", "Desempenho máximo")
+                AssertOptions(form4.ComboBoxGraficos, "Melhorar Gráficos da ENB", "Reduzir Gráficos da ENB")
+                AssertOptions(form4.ComboBoxDesempenhoMTA, "Otimizar MTA", "Aumentar FPS", "Melhorar latência")
+            End Sub)
+    End Sub
+
+    Private Shared Sub AssertOptions(comboBox As ComboBox, ParamArray options As String())
+        Assert.Equal(options, comboBox.Items.Cast(Of String)())
+        Assert.Equal(0, comboBox.SelectedIndex)
+    End Sub
+
+    <Fact>
+    Public Sub IniciarWithoutAFolderAsksForOne()
+        UiSession.Run(
+            Sub(ui)
+                Dim form4 As New Form4()
+                form4.Show()
+                form4.ButtonIniciar.PerformClick()
+                ui.WaitFor(Function() ui.Messages.Count = 1)
+                Assert.Equal("Selecione o local do GTA primeiro.", ui.Messages(0))
+                Assert.Equal("Status", form4.LabelPainel1.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CopyPutsTheEnbFilesInTheGameFolder()
+        UiSession.Run(
+            Sub(ui)
+                Dim gameFolder = WriteEnbFiles(EnbFiles)
+                Dim form4 = ShowAndCopy(ui, gameFolder)
+                Assert.Equal({"Você deseja realmente copiar os arquivos da ENB para a pasta do GTA?", Success}, ui.Messages)
+                For Each name In EnbFiles
+                    Assert.Equal("ENB " & name, File.ReadAllText(Path.Combine(gameFolder, name)))
+                Next
+                Assert.Equal(500, form4.Panel1.Width)
+                Assert.Equal(620, form4.Panel2.Width)
+            End Sub)
+    End Sub
+
+    ' TelnoRel holds the given files; returns an empty game folder.
+    Private Function WriteEnbFiles(names As String()) As String
+        Directory.CreateDirectory(TelnoRel)
+        For Each name In names
+            File.WriteAllText(Path.Combine(TelnoRel, name), "ENB " & name)
+        Next
+        Return Directory.CreateDirectory(Path.Combine(Root, "GTA")).FullName
+    End Function
+
+    ' Procurar sets both the field and the text box.
+    Private Shared Sub ChooseFolder(form4 As Form4, folder As String)
+        SetPrivate(form4, "pastaGTA", folder)
+        form4.TextBoxPastaGTA.Text = folder
+    End Sub
+
+    ' Shows Form4, chooses the folder, answers "Yes" to "Iniciar" and waits until its timer stops.
+    Private Shared Function ShowAndCopy(ui As UiSession, gameFolder As String) As Form4
+        Dim form4 As New Form4()
+        form4.Show()
+        ChooseFolder(form4, gameFolder)
+        form4.ButtonIniciar.PerformClick()
+        ui.WaitFor(Function() Not CType(GetPrivate(form4, "timer"), Timer).Enabled)
+        Return form4
+    End Function
+End Class
