@@ -82,9 +82,11 @@ Public Class Form4
             timer = New Timer()
             timer.Interval = 50 ' Intervalo de atualização do temporizador (em milissegundos)
             AddHandler timer.Tick, AddressOf TimerTick
-            ' Only the Panel1 state is reset here. progressoPanel2, carregandoPanel2 and
-            ' copiadoComSucesso keep their values from an earlier run.
+            ' Both bars and the success message start anew on each run.
             progressoPanel1 = 0
+            progressoPanel2 = 0
+            carregandoPanel2 = False
+            copiadoComSucesso = False
             Panel1.Width = 0
             Panel1.Visible = True
             LabelPainel1.Text = "Preparando arquivos da ENB..." ' Nova mensagem
@@ -128,12 +130,11 @@ Public Class Form4
         ' Verifica se o progresso do Panel2 atingiu 100%
         If progressoPanel2 >= 620 Then
             ' Copia os arquivos da pasta oculta para a pasta do GTA apenas uma vez
-            CopiarArquivos()
+            Dim todosCopiados As Boolean = CopiarArquivos()
             ' Exibe mensagem de sucesso apenas uma vez
-            If Not copiadoComSucesso Then
-                ' This is set before the message box, so later ticks skip it. It is never reset,
-                ' so a second run in this form shows no success message. The message shows
-                ' whatever CopiarArquivos reported, since that method returns nothing.
+            If todosCopiados AndAlso Not copiadoComSucesso Then
+                ' This is set before the message box, so later ticks skip it; ButtonIniciar_Click
+                ' resets it. The message shows only when CopiarArquivos copied every file.
                 copiadoComSucesso = True
                 ExibirMensagemSucesso()
             End If
@@ -158,12 +159,13 @@ Public Class Form4
     End Sub
 
 
-    Private Sub CopiarArquivos()
+    Private Function CopiarArquivos() As Boolean
         Try
             Dim arquivos() As String = {"d3d9.dll", "enbeffect.fx", "enblocal.ini", "enbseries.ini"}
 
             ' Verifica se o diretório oculto existe antes de copiar os arquivos
             If Directory.Exists(DiretorioOculto) Then
+                Dim todosCopiados As Boolean = True
                 For Each arquivo As String In arquivos
                     Dim caminhoOrigem As String = Path.Combine(DiretorioOculto, arquivo)
                     Dim caminhoDestino As String = Path.Combine(pastaGTA, arquivo)
@@ -176,8 +178,10 @@ Public Class Form4
                         ' A missing file is reported on its own, and the loop goes on with the
                         ' rest.
                         MessageBox.Show("O arquivo " & arquivo & " não foi encontrado na pasta da ENB.")
+                        todosCopiados = False
                     End If
                 Next
+                Return todosCopiados
             Else
                 MessageBox.Show("A pasta TelnoRel não foi encontrada.")
             End If
@@ -186,7 +190,8 @@ Public Class Form4
             ' Any exception ends the loop, so the files after the failing one are not copied.
             MessageBox.Show("Erro ao copiar arquivos: " & ex.Message)
         End Try
-    End Sub
+        Return False
+    End Function
 
     Private Sub ExibirMensagemSucesso()
         MessageBox.Show("Arquivos da ENB copiados com sucesso para a pasta do GTA!")

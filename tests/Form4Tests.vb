@@ -50,6 +50,33 @@ Public Class Form4Tests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SecondCopyRunsBothBarsAndReportsSuccessAgain()
+        UiSession.Run(
+            Sub(ui)
+                Dim form4 = ShowAndCopy(ui, WriteEnbFiles(EnbFiles))
+                Dim secondFolder = Directory.CreateDirectory(Path.Combine(Root, "GTA2")).FullName
+                ui.Messages.Clear()
+                ChooseFolder(form4, secondFolder)
+                form4.ButtonIniciar.PerformClick()
+                ui.WaitFor(Function() Not CType(GetPrivate(form4, "timer"), Timer).Enabled)
+                Assert.Equal(Success, ui.Messages.Last())
+                Assert.Equal(EnbFiles, EnbFiles.Where(Function(name) File.Exists(Path.Combine(secondFolder, name))))
+                Assert.Equal(620, form4.Panel2.Width)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MissingFileIsReportedByNameAndNotAsSuccess()
+        UiSession.Run(
+            Sub(ui)
+                Dim gameFolder = WriteEnbFiles(EnbFiles.Take(3).ToArray())
+                ShowAndCopy(ui, gameFolder)
+                Assert.Equal({"Você deseja realmente copiar os arquivos da ENB para a pasta do GTA?", "O arquivo enbseries.ini não foi encontrado na pasta da ENB."}, ui.Messages)
+                Assert.True(File.Exists(Path.Combine(gameFolder, "enblocal.ini")))
+            End Sub)
+    End Sub
+
     ' TelnoRel holds the given files; returns an empty game folder.
     Private Function WriteEnbFiles(names As String()) As String
         Directory.CreateDirectory(TelnoRel)
