@@ -3,7 +3,8 @@ Imports System.Net
 
 Public Class Form1
     Private AtualizacaoDisponivel As Boolean = False
-    Private AtualizacaoURL As String = "http://updates.example/wp-content/uploads/2025/03/Versao.txt"
+    Private AtualizacaoURL As String = ConfigurationManager.AppSettings("AtualizacaoURL")
+    Private ArquivosURL As String = ConfigurationManager.AppSettings("ArquivosURL")
     Private DiretorioOculto As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "TelnoRel")
     Private CaminhoVersao As String = Path.Combine(DiretorioOculto, "versao.txt")
     Private CaminhoUltimaAtualizacao As String = Path.Combine(DiretorioOculto, "ultima_atualizacao.txt")
@@ -101,11 +102,11 @@ Public Class Form1
 
         ' Dicionário com os arquivos a serem baixados
         Dim arquivosParaBaixar As New Dictionary(Of String, String) From {
-    {"d3d9.dll", "https://files.example/enb/raw/main/d3d9.dll"},
-    {"enbeffect.fx", "https://files.example/enb/raw/main/enbeffect.fx"},
-    {"enblocal.ini", "https://files.example/enb/raw/main/enblocal.ini"},
-    {"enbseries.ini", "https://files.example/enb/raw/main/enbseries.ini"},
-    {"PrineLor.exe", "https://files.example/enb/raw/main/Hype%20Enb%20Series%20Oficial.exe"}
+    {"d3d9.dll", ArquivosURL & "d3d9.dll"},
+    {"enbeffect.fx", ArquivosURL & "enbeffect.fx"},
+    {"enblocal.ini", ArquivosURL & "enblocal.ini"},
+    {"enbseries.ini", ArquivosURL & "enbseries.ini"},
+    {"PrineLor.exe", ArquivosURL & "Hype%20Enb%20Series%20Oficial.exe"}
 }
 
 

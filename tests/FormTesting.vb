@@ -94,7 +94,7 @@ Public MustInherit Class FormTest
         target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(target, value)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Root, True)
     End Sub
 End Class

@@ -1,0 +1,1 @@
+Placeholder for enbeffect.fx from the stub update server.
