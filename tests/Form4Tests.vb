@@ -57,9 +57,7 @@ Public Class Form4Tests
                 Dim form4 = ShowAndCopy(ui, WriteEnbFiles(EnbFiles))
                 Dim secondFolder = Directory.CreateDirectory(Path.Combine(Root, "GTA2")).FullName
                 ui.Messages.Clear()
-                ChooseFolder(form4, secondFolder)
-                form4.ButtonIniciar.PerformClick()
-                ui.WaitFor(Function() Not CType(GetPrivate(form4, "timer"), Timer).Enabled)
+                CopyTo(ui, form4, secondFolder)
                 Assert.Equal(Success, ui.Messages.Last())
                 Assert.Equal(EnbFiles, EnbFiles.Where(Function(name) File.Exists(Path.Combine(secondFolder, name))))
                 Assert.Equal(620, form4.Panel2.Width)
@@ -86,19 +84,20 @@ Public Class Form4Tests
         Return Directory.CreateDirectory(Path.Combine(Root, "GTA")).FullName
     End Function
 
-    ' Procurar sets both the field and the text box.
-    Private Shared Sub ChooseFolder(form4 As Form4, folder As String)
-        SetPrivate(form4, "pastaGTA", folder)
-        form4.TextBoxPastaGTA.Text = folder
-    End Sub
-
-    ' Shows Form4, chooses the folder, answers "Yes" to "Iniciar" and waits until its timer stops.
+    ' Shows Form4 and copies into the game folder.
     Private Shared Function ShowAndCopy(ui As UiSession, gameFolder As String) As Form4
         Dim form4 As New Form4()
         form4.Show()
-        ChooseFolder(form4, gameFolder)
-        form4.ButtonIniciar.PerformClick()
-        ui.WaitFor(Function() Not CType(GetPrivate(form4, "timer"), Timer).Enabled)
+        CopyTo(ui, form4, gameFolder)
         Return form4
     End Function
+
+    ' Chooses the folder as Procurar does (the field and the text box), answers "Yes" to "Iniciar"
+    ' and waits until the form's timer stops.
+    Private Shared Sub CopyTo(ui As UiSession, form4 As Form4, folder As String)
+        SetPrivate(form4, "pastaGTA", folder)
+        form4.TextBoxPastaGTA.Text = folder
+        form4.ButtonIniciar.PerformClick()
+        ui.WaitFor(Function() Not CType(GetPrivate(form4, "timer"), Timer).Enabled)
+    End Sub
 End Class

@@ -3,7 +3,7 @@ Imports System.Runtime.ExceptionServices
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' Runs a form test on its own UI thread and answers message boxes as a user would: under Mono
+' Runs form tests on a UI thread of their own and answers message boxes as a user would: under Mono
 ' a message box is a form in Application.OpenForms with its buttons in Controls.
 Friend Class UiSession
     Public ReadOnly Messages As New List(Of String)
