@@ -113,30 +113,22 @@ Public Class Form1
         Dim totalArquivos As Integer = arquivosParaBaixar.Count
         Dim progresso As Integer = 0
         Dim etapaAtual As Integer = 1
+        Dim alturaTotal As Integer = Panel1.Height
 
         For Each kvp In arquivosParaBaixar
             LabelStatus.Text = "Baixando " & kvp.Key & " (Etapa " & etapaAtual & " de " & totalArquivos & ")..."
 
-            ' Baixar cada arquivo
-            Await BaixarArquivo(kvp.Value, Path.Combine(DiretorioOculto, kvp.Key))
+            ' Baixar cada arquivo; uma falha interrompe a atualização
+            If Not Await BaixarArquivo(kvp.Value, Path.Combine(DiretorioOculto, kvp.Key)) Then Exit Function
 
             ' Atualizar a barra de progresso
             etapaAtual += 1
-            progresso += Panel1.Height \ totalArquivos
+            progresso += alturaTotal \ totalArquivos
             Panel1.Height = progresso
 
             ' Pequeno delay para visualização do progresso
             Await Task.Delay(1000)
         Next
-
-        ' Salvar a versão e data da última atualização
-        Dim dataAtualizacao As String = DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss")
-        File.WriteAllText(CaminhoUltimaAtualizacao, dataAtualizacao)
-        File.WriteAllText(CaminhoVersao, novaVersao)
-
-        ' Atualizar a interface
-        Label1.Text = "Versão: " & novaVersao
-        Label2.Text = "Última atualização: " & dataAtualizacao
 
         ' Verificar se o executável antigo existe antes de tentar movê-lo
         If File.Exists(CaminhoPrograma) Then
@@ -152,11 +144,11 @@ Public Class Form1
                 File.Delete(caminhoBackup)
             End If
 
-            ' Mover o executável atual para o backup
-            File.Move(CaminhoPrograma, caminhoBackup)
-
             ' Verificar se o novo executável realmente foi baixado antes de copiá-lo
             If File.Exists(NovoCaminhoPrograma) Then
+                ' Mover o executável atual para o backup
+                File.Move(CaminhoPrograma, caminhoBackup)
+
                 ' Copiar o novo executável baixado para o caminho principal
                 File.Copy(NovoCaminhoPrograma, CaminhoPrograma)
             Else
@@ -167,6 +159,15 @@ Public Class Form1
             MessageBox.Show("Erro: O executável não existe na pasta de destino.")
             Exit Function
         End If
+
+        ' Salvar a versão e data da última atualização
+        Dim dataAtualizacao As String = DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss")
+        File.WriteAllText(CaminhoUltimaAtualizacao, dataAtualizacao)
+        File.WriteAllText(CaminhoVersao, novaVersao)
+
+        ' Atualizar a interface
+        Label1.Text = "Versão: " & novaVersao
+        Label2.Text = "Última atualização: " & dataAtualizacao
 
         ' Exibir mensagem de sucesso
         LabelStatus.Text = "Atualização concluída!"
@@ -181,13 +182,15 @@ Public Class Form1
     End Function
 
 
-    Private Async Function BaixarArquivo(url As String, caminhoDestino As String) As Task
+    Private Async Function BaixarArquivo(url As String, caminhoDestino As String) As Task(Of Boolean)
         Try
             Using webClient As New WebClient
                 Await webClient.DownloadFileTaskAsync(New Uri(url), caminhoDestino)
             End Using
+            Return True
         Catch ex As Exception
             LabelStatus.Text = "Erro ao baixar " & Path.GetFileName(caminhoDestino)
+            Return False
         End Try
     End Function
 

@@ -60,6 +60,12 @@ Friend Class UiSession
         Next
     End Sub
 
+    ' Pumps the message loop for the given time.
+    Public Sub Pause(milliseconds As Integer)
+        Dim limit = DateTime.Now.AddMilliseconds(milliseconds)
+        WaitFor(Function() DateTime.Now > limit)
+    End Sub
+
     ' Pumps the message loop until the condition holds.
     Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 60)
         Dim limit = DateTime.Now.AddSeconds(seconds)

@@ -7,6 +7,7 @@ Public Class UpdateTests
 
     Private Shared ReadOnly RepoRoot As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
     Private ReadOnly Served As String = Path.Combine(Root, "served")
+    Private ReadOnly ProgramPath As String = Path.Combine(Root, "app", "PrineLor.exe")
 
     ' Serves a copy of stubs/updates and returns the version on offer.
     Private Function StartServer() As String
@@ -55,6 +56,16 @@ Public Class UpdateTests
         MyBase.Dispose()
     End Sub
 
+    ' Shows Form1 as if it ran from an "old program" in this test's app folder.
+    Private Function ShowForm1WithOldProgram() As Form1
+        Directory.CreateDirectory(Path.GetDirectoryName(ProgramPath))
+        File.WriteAllText(ProgramPath, "old program")
+        Dim form1 As New Form1()
+        SetPrivate(form1, "CaminhoPrograma", ProgramPath)
+        form1.Show()
+        Return form1
+    End Function
+
     <Fact>
     Public Sub SameVersionIsReportedAsUpToDate()
         Dim versao = StartServer()
@@ -85,18 +96,30 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
+    Public Sub FailedDownloadStopsTheUpdate()
+        StartServer()
+        UiSession.Run(
+            Sub(ui)
+                Dim form1 = ShowForm1WithOldProgram()
+                ui.WaitFor(Function() form1.LabelStatus.Text = "Erro ao baixar PrineLor.exe")
+                ui.Pause(3000)
+                Assert.Equal("Erro ao baixar PrineLor.exe", form1.LabelStatus.Text)
+                Assert.Equal("1.0.0", File.ReadAllText(Path.Combine(TelnoRel, "versao.txt")))
+                Assert.Equal("Versão: 1.0.0", form1.Label1.Text)
+                Assert.Equal("old program", File.ReadAllText(ProgramPath))
+                Assert.False(Directory.Exists(Path.Combine(TelnoRel, "Backup")))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NewVersionAnsweredYesUpdatesAndRestartsTheProgram()
         Dim versao = StartServer()
         Dim newProgram = File.ReadAllBytes(GetType(Form1).Assembly.Location)
         File.WriteAllBytes(Path.Combine(Served, NewProgramName()), newProgram)
-        Dim program = Path.Combine(Directory.CreateDirectory(Path.Combine(Root, "app")).FullName, "PrineLor.exe")
-        File.WriteAllText(program, "old program")
         UiSession.Run(
             Sub(ui)
-                Dim form1 As New Form1()
-                SetPrivate(form1, "CaminhoPrograma", program)
-                form1.Show()
-                ui.WaitFor(Function() ProcessesUnder(program).Any())
+                Dim form1 = ShowForm1WithOldProgram()
+                ui.WaitFor(Function() ProcessesUnder(ProgramPath).Any())
                 ui.WaitFor(Function() Not form1.Visible)
                 Assert.Equal({"Versão Online: " & versao & vbCrLf & "Versão Atual: 1.0.0", "Nova atualização disponível! Deseja baixar?"}, ui.Messages)
                 For Each name In {"d3d9.dll", "enbeffect.fx", "enblocal.ini", "enbseries.ini"}
@@ -110,7 +133,7 @@ Public Class UpdateTests
                 Assert.Equal("Última atualização: " & updated, form1.Label2.Text)
                 Assert.Equal("Atualização concluída!", form1.LabelStatus.Text)
                 Assert.Equal("old program", File.ReadAllText(Path.Combine(TelnoRel, "Backup", "PrineLor.exe")))
-                Assert.Equal(newProgram, File.ReadAllBytes(program))
+                Assert.Equal(newProgram, File.ReadAllBytes(ProgramPath))
                 Assert.Equal(newProgram, File.ReadAllBytes(Path.Combine(Desktop, "PrineLor (Atualizado).exe")))
             End Sub)
     End Sub
