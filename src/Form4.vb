@@ -79,6 +79,8 @@ Public Class Form4
 
         If resultado = DialogResult.Yes Then
             ' Se o usuário confirmar, prossegue com a cópia dos arquivos da ENB para a pasta do GTA
+            ' A run still ticking stops here, so only one timer drives the bars.
+            If timer IsNot Nothing Then timer.Dispose()
             timer = New Timer()
             timer.Interval = 50 ' Intervalo de atualização do temporizador (em milissegundos)
             AddHandler timer.Tick, AddressOf TimerTick
@@ -129,16 +131,17 @@ Public Class Form4
 
         ' Verifica se o progresso do Panel2 atingiu 100%
         If progressoPanel2 >= 620 Then
+            ' Stopped first, so no tick comes while a message box below is open.
+            timer.Stop()
             ' Copia os arquivos da pasta oculta para a pasta do GTA apenas uma vez
             Dim todosCopiados As Boolean = CopiarArquivos()
             ' Exibe mensagem de sucesso apenas uma vez
             If todosCopiados AndAlso Not copiadoComSucesso Then
-                ' This is set before the message box, so later ticks skip it; ButtonIniciar_Click
-                ' resets it. The message shows only when CopiarArquivos copied every file.
+                ' This is set before the message box; ButtonIniciar_Click resets it. The message
+                ' shows only when CopiarArquivos copied every file.
                 copiadoComSucesso = True
                 ExibirMensagemSucesso()
             End If
-            timer.Stop()
         ElseIf carregandoPanel2 Then
             ' This first runs on the same tick that sets carregandoPanel2. It reaches 620 after
             ' 124 ticks, about 6.2 seconds, one pixel past the designer width of 619 for Panel2,

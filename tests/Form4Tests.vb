@@ -65,6 +65,24 @@ Public Class Form4Tests
     End Sub
 
     <Fact>
+    Public Sub IniciarAgainDuringACopyLeavesNoTimerRunning()
+        UiSession.Run(
+            Sub(ui)
+                Dim gameFolder = WriteEnbFiles(EnbFiles)
+                Dim form4 As New Form4()
+                form4.Show()
+                SetPrivate(form4, "pastaGTA", gameFolder)
+                form4.ButtonIniciar.PerformClick()
+                ui.WaitFor(Function() form4.Panel1.Width >= 100)
+                CopyTo(ui, form4, gameFolder)
+                Assert.Equal(Success, ui.Messages.Last())
+                File.Delete(Path.Combine(gameFolder, "d3d9.dll"))
+                ui.Pause(500)
+                Assert.False(File.Exists(Path.Combine(gameFolder, "d3d9.dll")))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MissingFileIsReportedByNameAndNotAsSuccess()
         UiSession.Run(
             Sub(ui)
