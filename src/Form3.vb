@@ -2,7 +2,7 @@ Public Class Form3
     Private progresso As Integer = 0
 
     Private WithEvents timer As New Timer()
-    Private Sub ButtonIniciar_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         progresso = 0
         Painel1.Width = 0
         LabelPorcentagem.Text = "0%"
