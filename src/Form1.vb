@@ -59,7 +59,7 @@ Public Class Form1
         Await VerificarAtualizacoes(versaoAtual)
     End Sub
 
-    ' Agora, aceitando um parâmetro para a versão atual
+    ' Compara a versão atual com a versão online
     Private Async Function VerificarAtualizacoes(versaoAtual As String) As Task
         Dim versaoOnline As String
 

@@ -91,7 +91,7 @@ Public Class Form4
             copiadoComSucesso = False
             Panel1.Width = 0
             Panel1.Visible = True
-            LabelPainel1.Text = "Preparando arquivos da ENB..." ' Nova mensagem
+            LabelPainel1.Text = "Preparando arquivos da ENB..."
             timer.Start()
         End If
     End Sub
